@@ -348,4 +348,12 @@ Module ModMT2173_Main
         gFnc郵便名称取得 = strRtn
     End Function
 
+    Public Sub Main()
+        gintIni会社 = My.Settings.会社
+        gstrIniオラクル = My.Settings.オラクル
+        mcnnMate.ConnectionString = gstrIniオラクル
+        mcnnMate.Open()
+        Application.Run(gFrm顧客範囲)
+    End Sub
+
 End Module

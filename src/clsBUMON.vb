@@ -1,0 +1,7 @@
+Namespace Global.clsBUMON
+
+    ' 部門マスタクラス
+    Public Class mclsBUMON
+    End Class
+
+End Namespace

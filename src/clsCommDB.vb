@@ -1,0 +1,7 @@
+Namespace Global.clsCommDB
+
+    ' 共通DBクラス
+    Public Class mclsCommDB
+    End Class
+
+End Namespace

@@ -1,0 +1,7 @@
+Namespace Global.clsSYOHN
+
+    ' 商品マスタクラス
+    Public Class mclsSYOHN
+    End Class
+
+End Namespace

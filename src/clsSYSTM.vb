@@ -1,0 +1,7 @@
+Namespace Global.clsSYSTM
+
+    ' システムマスタクラス
+    Public Class mclsSYSTM
+    End Class
+
+End Namespace
