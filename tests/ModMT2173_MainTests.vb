@@ -14,7 +14,7 @@ Public Class ModMT2173_MainTests
             Next
         End Using
 
-        '起動と同じ順：接続、会社、画面のLoad
+        '起動と同じ順：会社、接続、画面のLoad
         gintIni会社 = 1
         mcnnMate.ConnectionString = strDb
         mcnnMate.Open()
