@@ -334,9 +334,8 @@ Module ModMT2173_Main
         Dim lngCd As Integer
 
         ' Takes at most the first 8 characters and drops hyphens, so "123-4567" becomes 1234567.
-        ' With Option Strict Off the string is converted to Integer implicitly, and an empty or
-        ' non-numeric remainder throws.
-        lngCd = Replace(Mid(strSUB, 1, 8), "-", "")
+        ' An empty or non-numeric remainder gives code 0, which finds no name.
+        Integer.TryParse(Replace(Mid(strSUB, 1, 8), "-", ""), lngCd)
         ' gobjZipmf is shared as well, so the code set here replaces any earlier one.
         With gobjZipmf
             .mintCD = lngCd

@@ -46,6 +46,8 @@ Public Class ModMT2173_MainTests
     Public Sub 郵便名称取得()
         Assert.Equal("東京都千代田区", gFnc郵便名称取得("123-4567"))
         Assert.Equal("", gFnc郵便名称取得(""))
+        Assert.Equal("", gFnc郵便名称取得("-"))
+        Assert.Equal("", gFnc郵便名称取得("未登録"))
     End Sub
 
 End Class
