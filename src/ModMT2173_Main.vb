@@ -179,7 +179,7 @@ Module ModMT2173_Main
     ''' <summary>
     ''' Bound 4 matches C_ヘッダー4, the largest header group constant, and index 0 is also allocated.
     ''' </summary>
-    Public gudt帳票ヘッダー項目Data(4) As 帳票ヘッダー項目
+    Public gudt帳票ヘッダー項目Data(C_ヘッダー4) As 帳票ヘッダー項目
 
     Public Structure 帳票ヘッダー項目
         Public mstrHeaderNm1 As String
@@ -227,8 +227,8 @@ Module ModMT2173_Main
     ''' <summary>
     ''' Bounds 2 and 3 match C_チェック2 and C_ラジオ3, the largest of those constants.
     ''' </summary>
-    Public gudtチェックボックス項目Data(2) As mFrm顧客範囲.チェックボックス項目
-    Public gudtラジオボックス項目Data(3) As mFrm顧客範囲.チェックボックス項目
+    Public gudtチェックボックス項目Data(C_チェック2) As mFrm顧客範囲.チェックボックス項目
+    Public gudtラジオボックス項目Data(C_ラジオ3) As mFrm顧客範囲.チェックボックス項目
     Public gudt項目Data(20) As mFrm顧客範囲.項目
 
     Public gintRbnFlag As Integer
