@@ -331,14 +331,14 @@ Module ModMT2173_Main
 
     Public Function gFnc郵便名称取得(ByVal strSUB As String) As String
         Dim strRtn As String = ""
-        Dim lngCd As Integer
+        Dim intCd As Integer
 
         ' Takes at most the first 8 characters and drops hyphens, so "123-4567" becomes 1234567.
         ' An empty or non-numeric remainder gives code 0, which finds no name.
-        Integer.TryParse(Replace(Mid(strSUB, 1, 8), "-", ""), lngCd)
+        Integer.TryParse(Replace(Mid(strSUB, 1, 8), "-", ""), intCd)
         ' gobjZipmf is shared as well, so the code set here replaces any earlier one.
         With gobjZipmf
-            .mintCD = lngCd
+            .mintCD = intCd
             If .fncZIPMF_Check = True Then
                 strRtn = .mstrZIPMF_Name
             End If
